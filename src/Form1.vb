@@ -101,8 +101,8 @@ Public Class Form1
     End Sub
     Private Function IsUnderStartupPath(ByVal relPath As String) As Boolean
         Try
-            Dim baseDir As String = System.IO.Path.GetFullPath(Application.StartupPath).TrimEnd("\"c) & "\"
-            Dim full As String = System.IO.Path.GetFullPath(Application.StartupPath & relPath.Split(","c)(0).Replace("/", "\")).TrimEnd("\"c) & "\"
+            Dim baseDir As String = System.IO.Path.GetFullPath(Application.StartupPath).Replace("/", "\").TrimEnd("\"c) & "\"
+            Dim full As String = System.IO.Path.GetFullPath(Application.StartupPath & relPath.Split(","c)(0).Replace("/", "\")).Replace("/", "\").TrimEnd("\"c) & "\"
             Return full.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase)
         Catch ex As Exception
             Return False

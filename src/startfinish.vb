@@ -26,9 +26,6 @@ Public Class startfinish
         pbimg = My.Resources.ResourceManager.GetObject("_" & r.Next(1, 10))
 
 
-        ' Zipo sets Location from the background thread, which otherwise throws.
-        CheckForIllegalCrossThreadCalls = False
-
         StartMoving()
 
         ' Centres the label horizontally, e.g. 335/2 - 212/2 = 61.5, stored as 62.
@@ -43,11 +40,13 @@ Public Class startfinish
     End Sub
     Public Sub Zipo()
 
-        ' Steps 2 pixels left per pass with no pause, until X is no longer above ZipStop; the stop
-        ' may sit below -200, so the panel is disposed on the way.
-        While Location.X > ZipStop
-            Location = New Point(Location.X - 2, Location.Y)
-            If Location.X <= -200 Then Me.Dispose()
+        ' Steps 2 pixels left per pass, each on the form's thread, until X is no longer above ZipStop;
+        ' the stop may sit below -200, so the panel is disposed on the way and the loop ends.
+        While Not IsDisposed AndAlso Location.X > ZipStop
+            Invoke(Sub()
+                       Location = New Point(Location.X - 2, Location.Y)
+                       If Location.X <= -200 Then Me.Dispose()
+                   End Sub)
         End While
 
 

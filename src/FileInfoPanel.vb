@@ -1,0 +1,3 @@
+Public Class FileInfoPanel
+
+End Class
