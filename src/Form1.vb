@@ -61,29 +61,31 @@ Public Class Form1
                 While Not sr.EndOfStream
                     sPage = sr.ReadLine()
 
-                    If Not sPage Is Nothing Then
+                    If Not String.IsNullOrEmpty(sPage) Then
                         result = sPage.Substring(1)
                         k &= "." & result & vbNewLine
                         If Not result.Contains("FileUpdates371.php") AndAlso IsUnderStartupPath(result) Then
                             Files.Add(result)
                             If Not result Is Nothing Then
-                                CheckDir(result.Substring(0, result.LastIndexOf("/")))
+                                CheckDir(result.Split(",")(0).Substring(0, result.Split(",")(0).LastIndexOf("/")))
                             End If
                         End If
                     End If
                 End While
-                Using reader As New System.IO.StreamReader(System.Windows.Forms.Application.StartupPath & "\" & VerFile)
-                    Do While (Not reader.EndOfStream)
-                        sPage = reader.ReadLine()
+                If My.Computer.FileSystem.FileExists(System.Windows.Forms.Application.StartupPath & "\" & VerFile) Then
+                    Using reader As New System.IO.StreamReader(System.Windows.Forms.Application.StartupPath & "\" & VerFile)
+                        Do While (Not reader.EndOfStream)
+                            sPage = reader.ReadLine()
 
-                        If Not sPage Is Nothing Then
-                            Dim result2 As String = sPage.Substring(1)
+                            If Not String.IsNullOrEmpty(sPage) Then
+                                Dim result2 As String = sPage.Substring(1)
 
-                            Files.Remove(result2)
-                        End If
+                                Files.Remove(result2)
+                            End If
 
-                    Loop
-                End Using
+                        Loop
+                    End Using
+                End If
                 NumOfFiles = Files.Count - 1
             End Using
         Catch ex As Exception
@@ -140,7 +142,7 @@ Public Class Form1
         ff.ZipStop = StopPoint
         ff.Tag = NumOfFiles
         Dim rnd As New Random
-        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.LastIndexOf("/"))
+        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/"))
         ff.PictureBox2.BackColor = Color.FromArgb(255, (rnd.Next(0, 255)), (rnd.Next(0, 255)), (rnd.Next(0, 255)))
         Try
             ff.Label1.Text = str.Substring(0, str.LastIndexOf(".")).Replace(".", "").Replace("/", "")
@@ -148,7 +150,7 @@ Public Class Form1
             ff.Label1.Text = Files(NumOfFiles).ToString.Split(",")(0).Replace("/", "")
         End Try
         Try
-            ff.Label2.Text = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.LastIndexOf(".")).Replace(".", "")
+            ff.Label2.Text = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf(".")).Replace(".", "")
         Catch ex As Exception
             ff.Label2.Text = "Unknown"
         End Try
@@ -172,6 +174,7 @@ Public Class Form1
 
     End Sub
     Private Sub OnFileDownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+        CType(sender, System.Net.WebClient).Dispose()
         If e.Cancelled Then
 
         ElseIf e.Error IsNot Nothing Then
@@ -241,7 +244,7 @@ Public Class Form1
             CType(Panel1.Controls(0), FileInfoPanel).Label3.Location = New Point((CType(Panel1.Controls(0), FileInfoPanel).Panel1.Width / 2) - (CType(Panel1.Controls(0), FileInfoPanel).Label3.Width / 2), CType(Panel1.Controls(0), FileInfoPanel).Label3.Location.Y)
             Timer1.Enabled = True
         Catch ex As Exception
-            MsgBox(ex.InnerException.ToString)
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -250,12 +253,16 @@ Public Class Form1
         ProgressBar1.Visible = True
         Label2.Visible = True
 
-        Timer1.Enabled = True
+        If Files.Count = 0 Then
+            Timer4.Enabled = True
+        Else
+            Timer1.Enabled = True
+        End If
     End Sub
 
     Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs) Handles Timer3.Tick
         Dim str As String
-        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.LastIndexOf("/"))
+        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/"))
         Timer3.Enabled = False
         ProgressBar1.Value = 0
         Dim webClient As New System.Net.WebClient()
@@ -265,7 +272,7 @@ Public Class Form1
         If Files(NumOfFiles).ToString.Split(",")(0).Contains("InfinityBlue.exe") Then
             webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).ToString.Split(",")(0)), Application.StartupPath & "\InfinityBlueUpdate.exe")
         Else
-            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).ToString.Split(",")(0)), Application.StartupPath & Files(NumOfFiles).ToString.Split(",")(0).Substring(0, Files(NumOfFiles).ToString.LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
+            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).ToString.Split(",")(0)), Application.StartupPath & Files(NumOfFiles).ToString.Split(",")(0).Substring(0, Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
         End If
 
 

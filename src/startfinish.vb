@@ -40,9 +40,9 @@ Public Class startfinish
     End Sub
     Public Sub Zipo()
 
-        ' Steps 2 pixels left per pass, each on the form's thread, until X is no longer above ZipStop;
+        ' Steps 2 pixels left per pass, each on the form's thread, until X is no longer above ZipStop or a newer StartMoving takes over;
         ' the stop may sit below -200, so the panel is disposed on the way and the loop ends.
-        While Not IsDisposed AndAlso Location.X > ZipStop
+        While ZipThread Is Threading.Thread.CurrentThread AndAlso Not IsDisposed AndAlso Location.X > ZipStop
             Invoke(Sub()
                        Location = New Point(Location.X - 2, Location.Y)
                        If Location.X <= -200 Then Me.Dispose()

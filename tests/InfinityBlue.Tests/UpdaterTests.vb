@@ -110,6 +110,8 @@ Public Class UpdaterTests
     <Fact>
     Sub DownloadUpdates_InstallsEachFileRecordsTheListAndStartsTheMainProgram()
         Serve("sub/deep/a.txt", "b.dat", "InfinityBlue.exe")
+        ' A first run: there is no Updates file yet.
+        IO.File.Delete(Path.Combine(ProgramFolder, "Updates"))
         Dim updater As Process = StartUpdater()
         Await("3 Updates Available")
         Click("Continue")
@@ -135,11 +137,14 @@ Public Class UpdaterTests
     End Sub
 
     <Fact>
-    Sub Errors_UnreachableServerAndFailedDownloadShowMessages()
+    Sub Errors_UnreachableServerShowsAMessageThenContinueStartsTheMainProgram_FailedDownloadShowsMessages()
         Dim unreachable As Process = StartUpdater()
         Click("OK")
         Await("0 Updates Available")
-        unreachable.Kill()
+        Click("Continue")
+        Assert.True(unreachable.WaitForExit(20000))
+        Assert.True(IO.File.Exists(Path.Combine(ProgramFolder, "main-started")))
+        IO.File.Delete(Path.Combine(ProgramFolder, "main-started"))
 
         Serve("a.txt")
         StartUpdater()
