@@ -21,7 +21,6 @@ Public Class Form1
         Dim fz As New startfinish
         fz.Location = New Point(Panel1.Width + 100, 10)
         fz.ZipStop = StopPoint
-        Dim rnd As New Random
         fz.ZipTimeout = 1
         Panel1.Controls.Add(fz)
         i += 1
@@ -38,7 +37,6 @@ Public Class Form1
         Dim fz As New startfinish
         fz.Location = New Point(Panel1.Width + 100, 10)
         fz.ZipStop = StopPoint
-        Dim rnd As New Random
         fz.ZipTimeout = 1
         Panel1.Controls.Add(fz)
         fz.Label1.Text = "Download Updates"
@@ -49,10 +47,9 @@ Public Class Form1
         Button2.Location = New Point((Me.Width / 2) - (Button2.Width / 2), Button2.Location.Y)
         ProgressBar1.Location = New Point((Me.Width / 2) - (ProgressBar1.Width / 2), ProgressBar1.Location.Y)
         Try
-            Dim Url As String = DownloadURL
             Dim Req As System.Net.HttpWebRequest
             Dim Resp As System.Net.WebResponse
-            Req = DirectCast(System.Net.WebRequest.Create(Url), System.Net.HttpWebRequest)
+            Req = DirectCast(System.Net.WebRequest.Create(DownloadURL), System.Net.HttpWebRequest)
             Resp = Req.GetResponse()
 
             Dim sPage As String = ""
@@ -167,10 +164,7 @@ Public Class Form1
 
     End Sub
     Private Sub OnDownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
-        Dim totalSize As Long = e.TotalBytesToReceive
-        Dim downloadedSize As Long = e.BytesReceived
-        Dim percentage As Integer = e.ProgressPercentage
-        Me.ProgressBar1.Value = percentage
+        Me.ProgressBar1.Value = e.ProgressPercentage
 
     End Sub
     Private Sub OnFileDownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
@@ -213,7 +207,6 @@ Public Class Form1
                     Dim fz As New startfinish
                     fz.Location = New Point(Panel1.Width + 100, 10)
                     fz.ZipStop = StopPoint
-                    Dim rnd As New Random
                     fz.ZipTimeout = 1
                     Panel1.Controls.Add(fz)
                     fz.Label1.Text = "SUCCESS"
