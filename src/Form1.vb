@@ -14,7 +14,7 @@ Public Class Form1
 
             Dim zf As startfinish = CType(c, startfinish)
             zf.ZipStop -= 400
-            CType(c, startfinish).StartMoving()
+            zf.StartMoving()
         Next
 
         '/////////////////////////////
@@ -30,7 +30,7 @@ Public Class Form1
 
             Dim zf As startfinish = CType(c, startfinish)
             zf.ZipStop -= 400
-            CType(c, startfinish).StartMoving()
+            zf.StartMoving()
         Next
 
         '/////////////////////////////
@@ -125,11 +125,11 @@ Public Class Form1
             If TypeOf d Is FileInfoPanel Then
                 Dim fz As FileInfoPanel = CType(d, FileInfoPanel)
                 fz.ZipStop -= 400
-                CType(d, FileInfoPanel).StartMoving()
+                fz.StartMoving()
             Else
                 Dim fz As startfinish = CType(d, startfinish)
                 fz.ZipStop -= 400
-                CType(d, startfinish).StartMoving()
+                fz.StartMoving()
             End If
         Next
         '/////////////////////////////
@@ -139,15 +139,15 @@ Public Class Form1
         ff.ZipStop = StopPoint
         ff.Tag = NumOfFiles
         Dim rnd As New Random
-        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/"))
+        str = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf("/"))
         ff.PictureBox2.BackColor = Color.FromArgb(255, (rnd.Next(0, 255)), (rnd.Next(0, 255)), (rnd.Next(0, 255)))
         Try
             ff.Label1.Text = str.Substring(0, str.LastIndexOf(".")).Replace(".", "").Replace("/", "")
         Catch ex As Exception
-            ff.Label1.Text = Files(NumOfFiles).ToString.Split(",")(0).Replace("/", "")
+            ff.Label1.Text = Files(NumOfFiles).Split(",")(0).Replace("/", "")
         End Try
         Try
-            ff.Label2.Text = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf(".")).Replace(".", "")
+            ff.Label2.Text = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf(".")).Replace(".", "")
         Catch ex As Exception
             ff.Label2.Text = "Unknown"
         End Try
@@ -194,11 +194,11 @@ Public Class Form1
                         If TypeOf c Is FileInfoPanel Then
                             Dim zf As FileInfoPanel = CType(c, FileInfoPanel)
                             zf.ZipStop -= 400
-                            CType(c, FileInfoPanel).StartMoving()
+                            zf.StartMoving()
                         Else
                             Dim zf As startfinish = CType(c, startfinish)
                             zf.ZipStop -= 400
-                            CType(c, startfinish).StartMoving()
+                            zf.StartMoving()
                         End If
 
                     Next
@@ -255,17 +255,17 @@ Public Class Form1
 
     Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs) Handles Timer3.Tick
         Dim str As String
-        str = Files(NumOfFiles).ToString.Split(",")(0).Substring(Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/"))
+        str = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf("/"))
         Timer3.Enabled = False
         ProgressBar1.Value = 0
         Dim webClient As New System.Net.WebClient()
         AddHandler webClient.DownloadProgressChanged, AddressOf OnDownloadProgressChanged
         AddHandler webClient.DownloadFileCompleted, AddressOf OnFileDownloadCompleted
 
-        If Files(NumOfFiles).ToString.Split(",")(0).Contains("InfinityBlue.exe") Then
-            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).ToString.Split(",")(0)), Application.StartupPath & "\InfinityBlueUpdate.exe")
+        If Files(NumOfFiles).Split(",")(0).Contains("InfinityBlue.exe") Then
+            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).Split(",")(0)), Application.StartupPath & "\InfinityBlueUpdate.exe")
         Else
-            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).ToString.Split(",")(0)), Application.StartupPath & Files(NumOfFiles).ToString.Split(",")(0).Substring(0, Files(NumOfFiles).ToString.Split(",")(0).LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
+            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).Split(",")(0)), Application.StartupPath & Files(NumOfFiles).Split(",")(0).Substring(0, Files(NumOfFiles).Split(",")(0).LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
         End If
 
 
