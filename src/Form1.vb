@@ -1,7 +1,7 @@
 Public Class Form1
     Dim Files As New List(Of String)
-    Public NumOfFiles
-    Dim k As String = ""
+    Public FileIndex
+    Dim ServerList As String = ""
     Dim VerFile As String = "Updates"
 
     Public DownloadURL = Launch.CommandVars.split("|"c)(2)
@@ -23,7 +23,7 @@ Public Class Form1
         fz.ZipStop = StopPoint
         fz.ZipTimeout = 1
         Panel1.Controls.Add(fz)
-        i += 1
+        ZipCount += 1
     End Sub
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         For Each c As Control In Panel1.Controls
@@ -41,7 +41,7 @@ Public Class Form1
         Panel1.Controls.Add(fz)
         fz.Label1.Text = "Download Updates"
         fz.Label1.Location = New Point((fz.Panel1.Width / 2) - (fz.Label1.Width / 2), fz.Label1.Location.Y)
-        i += 1
+        ZipCount += 1
         '///////////////////////////////////////////////////
         Label2.Location = New Point((Me.Width / 2) - (Label2.Width / 2), Label2.Location.Y)
         Button2.Location = New Point((Me.Width / 2) - (Button2.Width / 2), Button2.Location.Y)
@@ -60,7 +60,7 @@ Public Class Form1
 
                     If Not String.IsNullOrEmpty(sPage) Then
                         result = sPage.Substring(1)
-                        k &= "." & result & vbNewLine
+                        ServerList &= "." & result & vbNewLine
                         If Not result.Contains("FileUpdates371.php") AndAlso IsUnderStartupPath(result) Then
                             Files.Add(result)
                             If Not result Is Nothing Then
@@ -83,7 +83,7 @@ Public Class Form1
                         Loop
                     End Using
                 End If
-                NumOfFiles = Files.Count - 1
+                FileIndex = Files.Count - 1
             End Using
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -116,7 +116,7 @@ Public Class Form1
         End If
     End Sub
     Sub Download()
-        Label2.Text = "Downloading file " & (Files.Count - NumOfFiles) & " of " & Files.Count
+        Label2.Text = "Downloading file " & (Files.Count - FileIndex) & " of " & Files.Count
         Label2.Location = New Point((Me.Width / 2) - (Label2.Width / 2), Label2.Location.Y)
 
 
@@ -137,17 +137,17 @@ Public Class Form1
         Dim str As String
         ff.Location = New Point(Panel1.Width + 100, 10)
         ff.ZipStop = StopPoint
-        ff.Tag = NumOfFiles
+        ff.Tag = FileIndex
         Dim rnd As New Random
-        str = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf("/"))
+        str = Files(FileIndex).Split(",")(0).Substring(Files(FileIndex).Split(",")(0).LastIndexOf("/"))
         ff.PictureBox2.BackColor = Color.FromArgb(255, (rnd.Next(0, 255)), (rnd.Next(0, 255)), (rnd.Next(0, 255)))
         Try
             ff.Label1.Text = str.Substring(0, str.LastIndexOf(".")).Replace(".", "").Replace("/", "")
         Catch ex As Exception
-            ff.Label1.Text = Files(NumOfFiles).Split(",")(0).Replace("/", "")
+            ff.Label1.Text = Files(FileIndex).Split(",")(0).Replace("/", "")
         End Try
         Try
-            ff.Label2.Text = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf(".")).Replace(".", "")
+            ff.Label2.Text = Files(FileIndex).Split(",")(0).Substring(Files(FileIndex).Split(",")(0).LastIndexOf(".")).Replace(".", "")
         Catch ex As Exception
             ff.Label2.Text = "Unknown"
         End Try
@@ -157,7 +157,7 @@ Public Class Form1
         ff.Label3.Location = New Point((ff.Panel1.Width / 2) - (ff.Label3.Width / 2), ff.Label3.Location.Y)
         ff.ZipTimeout = 1
         Panel1.Controls.Add(ff)
-        i = i + 1
+        ZipCount = ZipCount + 1
 
 
         Timer3.Enabled = True
@@ -180,15 +180,15 @@ Public Class Form1
             End If
         Else
 
-            If Not NumOfFiles = 0 Then
-                NumOfFiles -= 1
+            If Not FileIndex = 0 Then
+                FileIndex -= 1
                 CType(Panel1.Controls(0), FileInfoPanel).Label3.Text = ("Updating File")
                 CType(Panel1.Controls(0), FileInfoPanel).Label3.ForeColor = Color.Orange
                 CType(Panel1.Controls(0), FileInfoPanel).Label3.Location = New Point((CType(Panel1.Controls(0), FileInfoPanel).Panel1.Width / 2) - (CType(Panel1.Controls(0), FileInfoPanel).Label3.Width / 2), CType(Panel1.Controls(0), FileInfoPanel).Label3.Location.Y)
                 Timer2.Enabled = True
             Else
                 Try
-                    My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\" & VerFile, k, False)
+                    My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\" & VerFile, ServerList, False)
                     'If Write is ok
                     For Each c As Control In Panel1.Controls
                         If TypeOf c Is FileInfoPanel Then
@@ -211,7 +211,7 @@ Public Class Form1
                     Panel1.Controls.Add(fz)
                     fz.Label1.Text = "SUCCESS"
                     fz.Label1.Location = New Point((fz.Panel1.Width / 2) - (fz.Label1.Width / 2), fz.Label1.Location.Y)
-                    i += 1
+                    ZipCount += 1
                     Label2.Text = "STARTING YOUR SOFTWARE"
                     Label2.Location = New Point((Me.Width / 2) - (Label2.Width / 2), Label2.Location.Y)
                     ProgressBar1.Visible = False
@@ -255,17 +255,17 @@ Public Class Form1
 
     Private Sub Timer3_Tick(sender As System.Object, e As System.EventArgs) Handles Timer3.Tick
         Dim str As String
-        str = Files(NumOfFiles).Split(",")(0).Substring(Files(NumOfFiles).Split(",")(0).LastIndexOf("/"))
+        str = Files(FileIndex).Split(",")(0).Substring(Files(FileIndex).Split(",")(0).LastIndexOf("/"))
         Timer3.Enabled = False
         ProgressBar1.Value = 0
         Dim webClient As New System.Net.WebClient()
         AddHandler webClient.DownloadProgressChanged, AddressOf OnDownloadProgressChanged
         AddHandler webClient.DownloadFileCompleted, AddressOf OnFileDownloadCompleted
 
-        If Files(NumOfFiles).Split(",")(0).Contains("InfinityBlue.exe") Then
-            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).Split(",")(0)), Application.StartupPath & "\InfinityBlueUpdate.exe")
+        If Files(FileIndex).Split(",")(0).Contains("InfinityBlue.exe") Then
+            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(FileIndex).Split(",")(0)), Application.StartupPath & "\InfinityBlueUpdate.exe")
         Else
-            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(NumOfFiles).Split(",")(0)), Application.StartupPath & Files(NumOfFiles).Split(",")(0).Substring(0, Files(NumOfFiles).Split(",")(0).LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
+            webClient.DownloadFileAsync(New Uri(DownloadURL.Replace("/FileUpdates371.php", "") & Files(FileIndex).Split(",")(0)), Application.StartupPath & Files(FileIndex).Split(",")(0).Substring(0, Files(FileIndex).Split(",")(0).LastIndexOf("/")).Replace("/", "\") & "\" & str.Replace("/", ""))
         End If
 
 

@@ -3,7 +3,7 @@ Public Class ZFunc
     ''' Half a 368-pixel slot left of the panel centre, read once on first use.
     ''' </summary>
     Public Shared StopPoint As Integer = (Form1.Panel1.Width / 2) - 184
-    Public Shared i = 1
+    Public Shared ZipCount = 1
     Public Shared Sub MoveAllZips(ByVal First As Integer)
         StopPoint -= 368
         For Each obj As Control In Form1.Panel1.Controls
