@@ -33,12 +33,12 @@ Public Class startfinish
     End Sub
     Public Sub StartMoving()
         ZipThread = New Threading.Thread(
-        AddressOf Zipo
+        AddressOf ZipToStop
       )
         ZipThread.IsBackground = True
         ZipThread.Start()
     End Sub
-    Public Sub Zipo()
+    Public Sub ZipToStop()
 
         ' Steps 2 pixels left per pass, each on the form's thread, until X is no longer above ZipStop or a newer StartMoving takes over;
         ' the stop may sit below -200, so the panel is disposed on the way and the loop ends.
@@ -53,14 +53,14 @@ Public Class startfinish
     End Sub
     Public Function SetImgOpacity(ByVal imgPic As Image, ByVal imgOpac As Single) As Image
         Dim bmp As New Bitmap(imgPic.Width, imgPic.Height)
-        Dim graphics__1 As Graphics = Graphics.FromImage(bmp)
+        Dim bmpGraphics As Graphics = Graphics.FromImage(bmp)
         Dim colormatrix As New ColorMatrix()
         Dim imgAttribute As New ImageAttributes()
         colormatrix.Matrix33 = imgOpac
         imgAttribute.SetColorMatrix(colormatrix, ColorMatrixFlag.[Default], ColorAdjustType.Bitmap)
-        graphics__1.DrawImage(imgPic, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, imgPic.Width, _
+        bmpGraphics.DrawImage(imgPic, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, imgPic.Width, _
          imgPic.Height, GraphicsUnit.Pixel, imgAttribute)
-        graphics__1.Dispose()
+        bmpGraphics.Dispose()
         imgAttribute.Dispose()
         Return bmp
     End Function
